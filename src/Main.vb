@@ -108,7 +108,7 @@ Public Class Main
             wholetest.ForeColor = Color.Red
         End If
     End Sub
-    Sub TestChecked(sender As Object, e As EventArgs)
+    Sub TestChecked(sender As Object, e As EventArgs) Handles wx.CheckedChanged, qq.CheckedChanged, tb.CheckedChanged, jd.CheckedChanged, bd.CheckedChanged, wyy.CheckedChanged, pdd.CheckedChanged, xy.CheckedChanged, bili.CheckedChanged, wb.CheckedChanged
         If wx.Checked = True And pdd.Checked = True And qq.Checked = True And tb.Checked = True And jd.Checked = True And bd.Checked = True And wyy.Checked = True And xy.Checked = True And bili.Checked = True And wb.Checked = True Then
             wholetest.Text = "完整测试：是"
             wholetest.ForeColor = Color.LimeGreen

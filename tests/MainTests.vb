@@ -5,6 +5,9 @@ Public Class MainTests
     Const Wx = "com.tencent.mm 8.0.1 812 830"
     Const Qq = "com.tencent.mobileqq 8.9.28 1020 1045"
     Const Tb = "com.taobao.taobao 10.18.10 1530 1562"
+    Shared ReadOnly AllTen As String() = {Wx, Qq, Tb, "com.jingdong.app.mall 11.6.4 1204 1230", "com.baidu.netdisk 12.1.0 990 1010",
+        "com.netease.cloudmusic 8.9.50 905 921", "com.xunmeng.pinduoduo 6.50.0 1300 1322", "com.taobao.idlefish 7.8.0 1150 1170",
+        "tv.danmaku.bili 7.20.0 1110 1133", "com.sina.weibo 13.2.1 987 1002"}
 
     Shared Sub New()
         Environment.SetEnvironmentVariable("PATH", Stubs & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
@@ -90,6 +93,19 @@ Public Class MainTests
             Dim report = TextOfBoxOpenedBy(AddressOf CType(form.Controls.Find("StartBtn", True)(0), Button).PerformClick)
             Assert.Matches("^测试时间：\d{4}/\d\d/\d\d/ \d\d:\d\d:\d\d\r\n", report)
             Assert.EndsWith(vbCrLf & "完整测试：否" & vbCrLf & vbCrLf & "微信[8.0.1]：1.642" & vbCrLf & "QQ[8.9.28]：2.065" & vbCrLf & vbCrLf & "总计：3.707", report)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub TickingAnAppTurnsTheFullTestLabel()
+        Using form = ShowMainWith(AllTen)
+            Assert.Equal("完整测试：是", form.wholetest.Text)
+            form.xy.Checked = False
+            Assert.Equal("完整测试：否", form.wholetest.Text)
+            Assert.Equal(Color.Red, form.wholetest.ForeColor)
+            form.xy.Checked = True
+            Assert.Equal("完整测试：是", form.wholetest.Text)
+            Assert.Equal(Color.LimeGreen, form.wholetest.ForeColor)
         End Using
     End Sub
 
