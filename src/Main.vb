@@ -6,7 +6,7 @@ Public Class Main
     Dim timeDura(9) As Double
     Dim appResult(9) As String
 
-    Private Declare Sub Sleep Lib "kernel32.DLL" (ByVal dwMilliseconds As Long)
+    Private Declare Sub Sleep Lib "kernel32.DLL" (ByVal dwMilliseconds As Integer)
 
     ' Main的两个主函数：开始测试、查找修复组件
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -123,127 +123,135 @@ Public Class Main
         ' Hiding the group box shows the "testing" label that lies beneath it.
         GroupBoxItem.Visible = False
         runCmd.Delay(100)
-        ' Force-stops all ten apps so that every launch below is a cold start.
-        For Each item In testApp
-            KillAppProcess(item)
-        Next
-        ' Every Sleep blocks the UI thread, so the window does not respond until the whole run
-        ' ends.
-        Sleep(3000)
-        ' wx
-        If wx.Checked = True Then
-            timeDura(0) = GetTime("wx")
-            appResult(0) = wx.Text & "：" & timeDura(0) & vbCrLf
-            ' Lets the app settle, closes it, then waits before the next launch so the stops do
-            ' not overlap.
-            Sleep(2000)
-            KillAppProcess("wx")
-            Sleep(2000)
-        Else
-            ' Zero and an empty string leave this app out of the total and the report, and clear
-            ' any result from an earlier run.
-            timeDura(0) = 0
-            appResult(0) = ""
-        End If
-        ' qq
-        If qq.Checked = True Then
-            timeDura(1) = GetTime("qq")
-            appResult(1) = qq.Text & "：" & timeDura(1) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("qq")
-            Sleep(2000)
-        Else
-            timeDura(1) = 0
-            appResult(1) = ""
-        End If
-        ' tb
-        If tb.Checked = True Then
-            timeDura(2) = GetTime("tb")
-            appResult(2) = tb.Text & "：" & timeDura(2) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("tb")
-            Sleep(2000)
-        Else
-            timeDura(2) = 0
-            appResult(2) = ""
-        End If
-        ' jd
-        If jd.Checked = True Then
-            timeDura(3) = GetTime("jd")
-            appResult(3) = jd.Text & "：" & timeDura(3) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("jd")
-            Sleep(2000)
-        Else
-            timeDura(3) = 0
-            appResult(3) = ""
-        End If
-        ' bd
-        If bd.Checked = True Then
-            timeDura(4) = GetTime("bd")
-            appResult(4) = bd.Text & "：" & timeDura(4) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("bd")
-            Sleep(2000)
-        Else
-            timeDura(4) = 0
-            appResult(4) = ""
-        End If
-        ' wyy
-        If wyy.Checked = True Then
-            timeDura(5) = GetTime("wyy")
-            appResult(5) = wyy.Text & "：" & timeDura(5) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("wyy")
-            Sleep(2000)
-        Else
-            timeDura(5) = 0
-            appResult(5) = ""
-        End If
-        ' pdd
-        If pdd.Checked = True Then
-            timeDura(6) = GetTime("pdd")
-            appResult(6) = pdd.Text & "：" & timeDura(6) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("pdd")
-            Sleep(2000)
-        Else
-            timeDura(6) = 0
-            appResult(6) = ""
-        End If
-        ' xy
-        If xy.Checked = True Then
-            timeDura(7) = GetTime("xy")
-            appResult(7) = xy.Text & "：" & timeDura(7) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("xy")
-            Sleep(2000)
-        Else
-            timeDura(7) = 0
-            appResult(7) = ""
-        End If
-        ' bili
-        If bili.Checked = True Then
-            timeDura(8) = GetTime("bili")
-            appResult(8) = bili.Text & "：" & timeDura(8) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("bili")
-            Sleep(2000)
-        Else
-            timeDura(8) = 0
-            appResult(8) = ""
-        End If
-        ' wb
-        If wb.Checked = True Then
-            timeDura(9) = GetTime("wb")
-            appResult(9) = wb.Text & "：" & timeDura(9) & vbCrLf
-            Sleep(2000)
-            KillAppProcess("wb")
-            Sleep(2000)
-        Else
-            timeDura(9) = 0
-            appResult(9) = ""
-        End If
+        Try
+            ' Force-stops all ten apps so that every launch below is a cold start.
+            For Each item In testApp
+                KillAppProcess(item)
+            Next
+            ' Every Sleep blocks the UI thread, so the window does not respond until the whole run
+            ' ends.
+            Sleep(3000)
+            ' wx
+            If wx.Checked = True Then
+                timeDura(0) = GetTime("wx")
+                appResult(0) = wx.Text & "：" & timeDura(0) & vbCrLf
+                ' Lets the app settle, closes it, then waits before the next launch so the stops do
+                ' not overlap.
+                Sleep(2000)
+                KillAppProcess("wx")
+                Sleep(2000)
+            Else
+                ' Zero and an empty string leave this app out of the total and the report, and clear
+                ' any result from an earlier run.
+                timeDura(0) = 0
+                appResult(0) = ""
+            End If
+            ' qq
+            If qq.Checked = True Then
+                timeDura(1) = GetTime("qq")
+                appResult(1) = qq.Text & "：" & timeDura(1) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("qq")
+                Sleep(2000)
+            Else
+                timeDura(1) = 0
+                appResult(1) = ""
+            End If
+            ' tb
+            If tb.Checked = True Then
+                timeDura(2) = GetTime("tb")
+                appResult(2) = tb.Text & "：" & timeDura(2) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("tb")
+                Sleep(2000)
+            Else
+                timeDura(2) = 0
+                appResult(2) = ""
+            End If
+            ' jd
+            If jd.Checked = True Then
+                timeDura(3) = GetTime("jd")
+                appResult(3) = jd.Text & "：" & timeDura(3) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("jd")
+                Sleep(2000)
+            Else
+                timeDura(3) = 0
+                appResult(3) = ""
+            End If
+            ' bd
+            If bd.Checked = True Then
+                timeDura(4) = GetTime("bd")
+                appResult(4) = bd.Text & "：" & timeDura(4) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("bd")
+                Sleep(2000)
+            Else
+                timeDura(4) = 0
+                appResult(4) = ""
+            End If
+            ' wyy
+            If wyy.Checked = True Then
+                timeDura(5) = GetTime("wyy")
+                appResult(5) = wyy.Text & "：" & timeDura(5) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("wyy")
+                Sleep(2000)
+            Else
+                timeDura(5) = 0
+                appResult(5) = ""
+            End If
+            ' pdd
+            If pdd.Checked = True Then
+                timeDura(6) = GetTime("pdd")
+                appResult(6) = pdd.Text & "：" & timeDura(6) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("pdd")
+                Sleep(2000)
+            Else
+                timeDura(6) = 0
+                appResult(6) = ""
+            End If
+            ' xy
+            If xy.Checked = True Then
+                timeDura(7) = GetTime("xy")
+                appResult(7) = xy.Text & "：" & timeDura(7) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("xy")
+                Sleep(2000)
+            Else
+                timeDura(7) = 0
+                appResult(7) = ""
+            End If
+            ' bili
+            If bili.Checked = True Then
+                timeDura(8) = GetTime("bili")
+                appResult(8) = bili.Text & "：" & timeDura(8) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("bili")
+                Sleep(2000)
+            Else
+                timeDura(8) = 0
+                appResult(8) = ""
+            End If
+            ' wb
+            If wb.Checked = True Then
+                timeDura(9) = GetTime("wb")
+                appResult(9) = wb.Text & "：" & timeDura(9) & vbCrLf
+                Sleep(2000)
+                KillAppProcess("wb")
+                Sleep(2000)
+            Else
+                timeDura(9) = 0
+                appResult(9) = ""
+            End If
+        Catch ex As Exception
+            ' Output that GetTime cannot read, as when the device is gone or an app did not launch,
+            ' ends the run here with the window shown again.
+            GroupBoxItem.Visible = True
+            MsgBox("测试失败！请检查设备连接及App能否正常启动！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, "错误")
+            Exit Sub
+        End Try
         ' The total is in seconds, because GetTime divides by 1000.
         Dim total As Double = 0
         For i = 0 To 9

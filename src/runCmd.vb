@@ -28,7 +28,7 @@ Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" _
             .UseShellExecute = False
             .RedirectStandardInput = True
             .RedirectStandardOutput = True
-            .RedirectStandardError = True
+            .RedirectStandardError = False
             .CreateNoWindow = True
         End With
 
@@ -48,9 +48,9 @@ Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" _
     Public Function JumpWeb(ByVal url As String)
         Dim x As IntPtr = IntPtr.Zero
         Dim y As String = "open"
-        Dim z As String = 1
-        Dim v As String = 1
-        ShellExecute(x, y, url, z, v, 0)
+        Dim z As String = ""
+        Dim v As String = ""
+        ShellExecute(x, y, url, z, v, 1)
     End Function
     Public Function CurrentMode()
         Dim re As Boolean

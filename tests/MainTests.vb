@@ -74,6 +74,13 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Sub CommandOutputIsReadWhateverErrorTextComesWithIt()
+        Dim run = Threading.Tasks.Task.Run(Function() runCmd.RunCmdAndReadOutput("bash -c ""head -c 100000 /dev/zero >&2; echo done"""))
+        Assert.True(run.Wait(10000))
+        Assert.Equal("done" & vbLf, run.Result)
+    End Sub
+
+    <Fact>
     Sub LoadTicksTheInstalledAppsWithTheirVersions()
         Using form = ShowMainWith(Wx, Qq)
             Assert.True(form.wx.Checked)
@@ -90,9 +97,13 @@ Public Class MainTests
     Sub StartReportsEachTickedAppWithItsTimeAndTheTotal()
         Using form = ShowMainWith(Wx, Qq, Tb)
             form.tb.Checked = False
-            Dim report = TextOfBoxOpenedBy(AddressOf CType(form.Controls.Find("StartBtn", True)(0), Button).PerformClick)
+            Dim start As Action = AddressOf CType(form.Controls.Find("StartBtn", True)(0), Button).PerformClick
+            Dim report = TextOfBoxOpenedBy(start)
             Assert.Matches("^测试时间：\d{4}/\d\d/\d\d/ \d\d:\d\d:\d\d\r\n", report)
             Assert.EndsWith(vbCrLf & "完整测试：否" & vbCrLf & vbCrLf & "微信[8.0.1]：1.642" & vbCrLf & "QQ[8.9.28]：2.065" & vbCrLf & vbCrLf & "总计：3.707", report)
+            IO.File.Delete(Phone)
+            Assert.StartsWith("测试失败！", TextOfBoxOpenedBy(start))
+            Assert.True(form.GroupBoxItem.Visible)
         End Using
     End Sub
 
