@@ -9,7 +9,7 @@ Public Class Main
     Private Declare Sub Sleep Lib "kernel32.DLL" (ByVal dwMilliseconds As Integer)
 
     ' Main的两个主函数：开始测试、查找修复组件
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Dir resolves these names against the current directory. End stops the process at once.
         If Dir("AdbWinApi.dll") = "" Or Dir("adb.exe") = "" Or Dir("AdbWinUsbApi.dll") = "" Then
             MsgBox("ADB组件缺失！请解压后再运行，或检查主程序目录下的文件！", MsgBoxStyle.Critical, "错误")
@@ -270,10 +270,10 @@ Public Class Main
         ' pipe.
         Dim getverinfo As String = runCmd.RunCmdAndReadOutput("adb shell dumpsys package " & GetPkg(appShortName) & " | findstr ""versionName""")
         Dim getverStr As String = Replace(getverinfo, " ", "")
-        ' Removes every space, the "versionName=" label and all line breaks. "
-        ' versionName=8.0.1" + vbCrLf becomes "[8.0.1]". If several lines match, their values run
-        ' together inside one pair of brackets.
-        GetVer = "[" & Replace((Replace((getverStr), "versionName=", "")), vbCrLf, "") & "]"
+        ' Removes every space, the "versionName=" label and all line breaks.
+        ' "    versionName=8.0.1" + vbCrLf becomes "[8.0.1]". If several lines match, their values
+        ' run together inside one pair of brackets.
+        GetVer = "[" & Replace(Replace(getverStr, "versionName=", ""), vbCrLf, "") & "]"
     End Function
 
     Function GetAct(appShortName As String) As String
@@ -319,7 +319,7 @@ Public Class Main
         ' Splits the "am start -W" output on ": " and adds the second and third pieces, with the
         ' "WaitTime" label removed from the second. Pieces 812 and 830 give (812 + 830) / 1000 =
         ' 1.642. Fewer than three pieces, or a piece that is not a number, throws here.
-        GetTime = (CDbl(Replace((strArray(1)), "WaitTime", "")) + CDbl(strArray(2))) / 1000
+        GetTime = (CDbl(Replace(strArray(1), "WaitTime", "")) + CDbl(strArray(2))) / 1000
     End Function
     Function KillAppProcess(appShortName As String)
         ' Shell returns without waiting for adb, which is why each call site sleeps afterwards.
